@@ -29,6 +29,12 @@ Public Class Form1
         ButtonThird = Button3
         MainForm = Me
         initsprache()
+        ' With a stored password the diary opens only when Form8 accepts it; otherwise it ends.
+        If File.Exists(Pfad & "password.ini") Then
+            Dim pw As Form8 = New Form8
+            pw.Abfrage = True
+            If pw.ShowDialog() <> DialogResult.OK Then Me.Close() : Exit Sub
+        End If
         lesencolor()
         lesenfonts()
         mouse(0)
@@ -356,8 +362,10 @@ Public Class Form1
         Dim sqlcmd As SqlCeCommand, sqlString As String
         If Sprache = 0 Then s1 = "Neu"
         If Sprache = 1 Then s1 = "New"
-        ' The next ID is one above the highest listed ID, for example IDs 1, 2 and 5 give 6. Only
-        ' the text is set; title and file stay empty.
+        ' The next ID is one above the highest ID, for example IDs 1, 2 and 5 give 6, so all entries
+        ' are listed first. Only the text is set; title and file stay empty.
+        filter = "*"
+        comboDB()
         i = imax + 1
         sqlcmd = New SqlCeCommand(sqlString, Connection)
         sqlString = "INSERT INTO Tagebuch (Datum, ID, Textx) VALUES ('" & ConvertSQLDate(Now) & "','" & i & "','" & s1 & "')"

@@ -45,8 +45,8 @@ Public Class Form3
         ' column.
         column = 2
         Feld = DataGrid1.Item(row, column)
-        ' If no idx entry matches, CurrentIndex keeps its old value but showRecord still gets
-        ' Feld.
+        ' If no idx entry matches (a month filter can leave the entry out of the list),
+        ' CurrentIndex keeps its old value and showRecord changes nothing.
         For cursor = 1 To cerun501.nmax
             If Feld = cerun501.idx(cursor) Then
                 cerun501.CurrentIndex = cursor

@@ -75,11 +75,12 @@ Public Class Form4
         ' of rows read here.
         Do While r.Read
             einträge = einträge + 1
-            Dim datei As String
+            ' Each pass starts from no file, so an entry without attachment adds nothing.
+            Dim datei As String = ""
             datei = r("Datei")
             Dim dateistrom As New FileStream(datei, FileMode.Open, FileAccess.Read)
             Dim br As New BinaryReader(dateistrom)
-            Dim dateispeicher
+            Dim dateispeicher = 0
             dateispeicher = br.BaseStream.Length()
             speicherx = speicherx + dateispeicher
             br.Close() : dateistrom = Nothing
@@ -212,9 +213,9 @@ Public Class Form4
         Dim html As String = Nothing
         If cerun501.Sprache = 0 Then html = pfadx & "Tagebuch\Tagebuch.html"
         If cerun501.Sprache = 1 Then html = pfadx & "Diary\Diary.html"
-        ' False overwrites an earlier page. The text uses the device default encoding, while the
-        ' meta line below declares windows-1252.
-        Dim tex As New StreamWriter(html, False, Encoding.Default)
+        ' False overwrites an earlier page. The text is written in windows-1252, as the meta line
+        ' below declares.
+        Dim tex As New StreamWriter(html, False, Encoding.GetEncoding(1252))
         tex.WriteLine("<html>")
         tex.WriteLine("<head>")
         tex.WriteLine("<meta http-equiv='Content-Language' content='de'>")

@@ -194,13 +194,17 @@ Module cerun501
         If Sprache = 1 Then m = "This is a Demo version. Not all functions are available. It show only 3 records."
         MsgBox(m, vbInformation, "Demo...")
     End Sub
+    Public Sub MsgBoxB(ByVal text As String, ByVal style As MsgBoxStyle, ByVal title As String)
+        MsgBox(text, style, title)
+    End Sub
     Public Function datei12(ByVal dateipfad)
         On Error Resume Next
         Dim t, nr As Object
-        ' This keeps the text after the last backslash: "\My Documents\a.txt" gives "a.txt". The
-        ' last character is never checked, so a trailing backslash is ignored.
+        ' This keeps the text after the last backslash or slash: "\My Documents\a.txt" and
+        ' "/home/a.txt" give "a.txt". The last character is never checked, so a trailing separator
+        ' is ignored.
         For nr = 1 To Len(dateipfad) - 1
-            If (Mid(dateipfad, nr, 1) = "\") Then
+            If (Mid(dateipfad, nr, 1) = "\") Or (Mid(dateipfad, nr, 1) = "/") Then
                 t = Mid(dateipfad, nr + 1, Len(dateipfad))
             End If
         Next
@@ -211,10 +215,11 @@ Module cerun501
         On Error Resume Next
         Dim t As String, nr As Object
         For nr = Len(dateipfad) - 1 To 1 Step -1
-            ' The loop runs backwards and overwrites t at every dot, so the leftmost dot wins:
-            ' "photo.2005.JPG" gives "2005.jpg". A name without a dot returns an empty result.
+            ' The loop runs backwards and stops at the first dot it meets, so the last dot wins:
+            ' "photo.2005.JPG" gives "jpg". A name without a dot returns an empty result.
             If (Mid(dateipfad, nr, 1) = ".") Then
                 t = LCase(Mid(dateipfad, nr + 1, Len(dateipfad)))
+                Exit For
             End If
         Next
         If t = " " Then t = ""
@@ -300,7 +305,7 @@ Module cerun501
     'Programmpfad auslesen ----------------------------------    
     Public Function apath() As Object
         Dim t As Object
-        t = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
+        t = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location)
         ' The trailing backslash lets callers append file names directly. Pfad is updated as a
         ' side effect.
         If Mid(t, Len(t)) <> "\" Then t = t & "\"

@@ -1,0 +1,31 @@
+' Stand-in for Windows Mobile's soft keyboard (Microsoft.WindowsCE.Forms.InputPanel). There is no
+' soft keyboard here, so the visible desktop is always the screen's working area.
+Imports System.Drawing
+Imports System.Windows.Forms
+
+Namespace Microsoft.WindowsCE.Forms
+
+    Public Class InputPanel
+        Private offen As Boolean
+
+        Public Event EnabledChanged As EventHandler
+
+        Public Property Enabled As Boolean
+            Get
+                Return offen
+            End Get
+            Set(ByVal value As Boolean)
+                If value = offen Then Exit Property
+                offen = value
+                RaiseEvent EnabledChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+        Public ReadOnly Property VisibleDesktop As Rectangle
+            Get
+                Return Screen.PrimaryScreen.WorkingArea
+            End Get
+        End Property
+    End Class
+
+End Namespace
