@@ -29,11 +29,12 @@ Public Class Form1
         ButtonThird = Button3
         MainForm = Me
         initsprache()
-        ' With a stored password the diary opens only when Form8 accepts it; otherwise it ends.
+        ' With a stored password the diary opens only when Form8 accepts it. Otherwise the window
+        ' closes as soon as it is made, which ends the program.
         If File.Exists(Pfad & "password.ini") Then
             Dim pw As Form8 = New Form8
             pw.Abfrage = True
-            If pw.ShowDialog() <> DialogResult.OK Then Me.Close() : Exit Sub
+            If pw.ShowDialog() <> DialogResult.OK Then BeginInvoke(New MethodInvoker(AddressOf Close)) : Exit Sub
         End If
         lesencolor()
         lesenfonts()
