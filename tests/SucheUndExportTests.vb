@@ -71,7 +71,7 @@ Public Class ExportTests
         Dim aufruf = Ausgabe(Sub() Exportieren(f, Sub(d) angezeigt = d.Label2.Text & "|" & d.Label3.Text))
         Assert.StartsWith("Files: 2" & vbCrLf & "Size: " & länge & " Bytes|\My Documents\: ", angezeigt)
         Assert.EndsWith(" Bytes free" & vbCrLf & "Memory OK.", angezeigt)
-        Dim seite = File.ReadAllText(ziel & "Diary.html", Encoding.GetEncoding(1252))
+        Dim seite = Encoding.GetEncoding(1252).GetString(File.ReadAllBytes(ziel & "Diary.html"))
         Assert.Contains("Erster Eintrag", seite)
         Assert.Contains("<img border='0' src='bild.jpg'", seite)
         Assert.True(File.Exists(ziel & "bild.jpg"))
@@ -88,7 +88,7 @@ Public Class ExportTests
     <Fact>
     Public Sub Seite_wählt_Bild_Video_Sound_oder_Link_nach_Endung_in_windows_1252()
         Dim f = Starten()
-        f.TextBox1.Text = "Grüße"
+        f.TextBox1.Text = "Grüße €"
         Eintrag(f, Now)
         Eintrag(f, Now)
         Eintrag(f, Now)
@@ -104,8 +104,8 @@ Public Class ExportTests
         Dim größe As String = Nothing
         Exportieren(f, Sub(d) größe = d.Label2.Text)
         Assert.Equal("Files: 5" & vbCrLf & "Size: " & summe & " Bytes", größe)
-        Dim seite = File.ReadAllText(ziel & "Diary.html", Encoding.GetEncoding(1252))
-        Assert.Contains("size='2' >Grüße</font></b>", seite)
+        Dim seite = Encoding.GetEncoding(1252).GetString(File.ReadAllBytes(ziel & "Diary.html"))
+        Assert.Contains("size='2' >Grüße €</font></b>", seite)
         Assert.Contains("<img border='0' src='ferien.2005.JPG' width='200' height='148' align='right'></td>", seite)
         Assert.Contains("width='200' height='175' align='right'>" & vbCrLf & "<param name='AudioStream' value='-1'>", seite)
         Assert.Contains("<param name='Filename' value='film.wmv'>", seite)
