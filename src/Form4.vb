@@ -80,7 +80,7 @@ Public Class Form4
             datei = r("Datei")
             Dim dateistrom As New FileStream(datei, FileMode.Open, FileAccess.Read)
             Dim br As New BinaryReader(dateistrom)
-            Dim dateispeicher = 0
+            Dim dateispeicher As Object = 0
             dateispeicher = br.BaseStream.Length()
             speicherx = speicherx + dateispeicher
             br.Close() : dateistrom = Nothing
