@@ -18,6 +18,7 @@ Public MustInherit Class Programmtest
     Private Declare Function dup2 Lib "libc" (ByVal fd As Integer, ByVal fd2 As Integer) As Integer
 
     Protected ReadOnly Ordner As String = cerun501.apath()
+    Protected Const Export As String = "/My Documents/Diary/"
     Protected ReadOnly Heute As String = FormatDateTime(Now, DateFormat.ShortDate)
     Private ReadOnly farben As String = File.ReadAllText(Ordner & "color.ini")
     Private ReadOnly eigene As String() = {"Tagebuch.sdf", "fonts.ini", "password.ini", "About.ini"}
@@ -28,12 +29,14 @@ Public MustInherit Class Programmtest
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        For Each uhr In uhren
+            uhr.Dispose()
+        Next
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             f.Dispose()
         Next
         If DiaryDatabase.Connection IsNot Nothing Then DiaryDatabase.Connection.Close()
         cerun501.filter = ""
-        If Directory.Exists(Anhänge) Then Directory.Delete(Anhänge, True)
         Aufräumen()
         File.WriteAllText(Ordner & "color.ini", farben)
     End Sub
@@ -41,6 +44,9 @@ Public MustInherit Class Programmtest
     Private Sub Aufräumen()
         For Each datei In eigene
             File.Delete(Ordner & datei)
+        Next
+        For Each verzeichnis In {Anhänge, Export}
+            If Directory.Exists(verzeichnis) Then Directory.Delete(verzeichnis, True)
         Next
     End Sub
 
@@ -73,6 +79,7 @@ Public MustInherit Class Programmtest
     ''' <summary>Hands the next modal dialog of type T (and of the named inner type) to the action.</summary>
     Protected Sub Antworten(Of T As Form)(ByVal aktion As Action(Of T), Optional ByVal art As String = Nothing)
         Dim uhr As New Timer With {.Interval = 50}
+        uhren.Add(uhr)
         AddHandler uhr.Tick, Sub()
                                  Dim dialog As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not beantwortet.Contains(f) AndAlso (art Is Nothing OrElse f.GetType().Name = art))
                                  If dialog Is Nothing Then Exit Sub
@@ -83,6 +90,7 @@ Public MustInherit Class Programmtest
         uhr.Start()
     End Sub
     Private ReadOnly beantwortet As New HashSet(Of Form)
+    Private ReadOnly uhren As New List(Of Timer)
 
     ''' <summary>Answers the next message boxes with these buttons in turn; Meldung and Titel keep the last one's text and title.</summary>
     Protected Meldung, Titel As String

@@ -46,11 +46,8 @@ End Class
 Public Class ExportTests
     Inherits Programmtest
 
-    Private ReadOnly ziel As String = "/My Documents/Diary/"
-
     Public Sub New()
         Directory.CreateDirectory("/My Documents")
-        If Directory.Exists(ziel) Then Directory.Delete(ziel, True)
     End Sub
 
     Private Sub Exportieren(ByVal f As Form1, ByVal prüfen As Action(Of Form4))
@@ -71,10 +68,10 @@ Public Class ExportTests
         Dim aufruf = Ausgabe(Sub() Exportieren(f, Sub(d) angezeigt = d.Label2.Text & "|" & d.Label3.Text))
         Assert.StartsWith("Files: 2" & vbCrLf & "Size: " & länge & " Bytes|\My Documents\: ", angezeigt)
         Assert.EndsWith(" Bytes free" & vbCrLf & "Memory OK.", angezeigt)
-        Dim seite = Encoding.GetEncoding(1252).GetString(File.ReadAllBytes(ziel & "Diary.html"))
+        Dim seite = Encoding.GetEncoding(1252).GetString(File.ReadAllBytes(Export & "Diary.html"))
         Assert.Contains("Erster Eintrag", seite)
         Assert.Contains("<img border='0' src='bild.jpg'", seite)
-        Assert.True(File.Exists(ziel & "bild.jpg"))
+        Assert.True(File.Exists(Export & "bild.jpg"))
         Assert.Contains("CreateProcess iexplore.exe \My Documents\Diary\Diary.html", aufruf)
         Antworten(Of Form4)(Sub(d)
                                 Antworten("Yes")
@@ -82,7 +79,7 @@ Public Class ExportTests
                                 d.MenuItem1.PerformClick()
                             End Sub)
         f.MenuItem31.PerformClick()
-        Assert.False(Directory.Exists(ziel))
+        Assert.False(Directory.Exists(Export))
     End Sub
 
     <Fact>
@@ -104,7 +101,7 @@ Public Class ExportTests
         Dim größe As String = Nothing
         Exportieren(f, Sub(d) größe = d.Label2.Text)
         Assert.Equal("Files: 5" & vbCrLf & "Size: " & summe & " Bytes", größe)
-        Dim seite = Encoding.GetEncoding(1252).GetString(File.ReadAllBytes(ziel & "Diary.html"))
+        Dim seite = Encoding.GetEncoding(1252).GetString(File.ReadAllBytes(Export & "Diary.html"))
         Assert.Contains("size='2' >Grüße €</font></b>", seite)
         Assert.Contains("<img border='0' src='ferien.2005.JPG' width='200' height='148' align='right'></td>", seite)
         Assert.Contains("width='200' height='175' align='right'>" & vbCrLf & "<param name='AudioStream' value='-1'>", seite)
@@ -113,7 +110,7 @@ Public Class ExportTests
         Assert.Contains("<param name='Filename' value='lied.mp3'>", seite)
         Assert.Contains("<a href='notiz.txt'> notiz.txt</a>", seite)
         For Each name In namen
-            Assert.True(File.Exists(ziel & name), name)
+            Assert.True(File.Exists(Export & name), name)
         Next
     End Sub
 
@@ -131,7 +128,7 @@ Public Class ExportTests
                                 Assert.EndsWith("NOT enough free memory.", d.Label3.Text)
                                 Antworten("OK")
                                 d.MenuItem2.PerformClick()
-                                Assert.False(Directory.Exists(ziel))
+                                Assert.False(Directory.Exists(Export))
                                 Using fs As New FileStream(groß, FileMode.Open)
                                     fs.SetLength(frei - 1)
                                 End Using
