@@ -269,7 +269,7 @@ Public Class Form1
             ' closes, the height follows the form again.
             TextBox2.Height = Bildschirmhöhe - TextBox2.Top - 4
         Else
-            TextBox2.Height = Me.Height - TextBox2.Top - 4
+            TextBox2.Height = Me.ClientSize.Height - TextBox2.Top - 4
         End If
     End Sub
 

@@ -1,5 +1,6 @@
 ' Stand-in for Windows Mobile's soft keyboard (Microsoft.WindowsCE.Forms.InputPanel). There is no
-' soft keyboard here, so the visible desktop is always the screen's working area.
+' soft keyboard here. On the device the window in front fills the screen, so the visible desktop is
+' the client area of the window in front, the last one in Application.OpenForms.
 Imports System.Drawing
 Imports System.Windows.Forms
 
@@ -23,7 +24,7 @@ Namespace Microsoft.WindowsCE.Forms
 
         Public ReadOnly Property VisibleDesktop As Rectangle
             Get
-                Return Screen.PrimaryScreen.WorkingArea
+                Return Application.OpenForms(Application.OpenForms.Count - 1).ClientRectangle
             End Get
         End Property
     End Class

@@ -52,6 +52,16 @@ Public Class BlätternTests
     End Sub
 
     <Fact>
+    Public Sub Das_Notizfeld_bleibt_nach_der_Tastatur_im_Fenster()
+        Dim f = Starten()
+        f.TextBox1.Focus()
+        f.TextBox2.Focus()
+        f.Button1.PerformClick()
+        Assert.Equal(f.ClientSize.Height - 4, f.TextBox2.Bottom)
+        Assert.Equal(Drawing.Point.Empty, f.AutoScrollPosition)
+    End Sub
+
+    <Fact>
     Public Sub Aktualisieren_liest_die_Datenbank_neu()
         Dim f = Starten()
         Dim cmd As New System.Data.SqlServerCe.SqlCeCommand("UPDATE Tagebuch SET Thema=@Thema WHERE [ID] = 2", DiaryDatabase.Connection)
