@@ -151,6 +151,8 @@ Public Class Form1
             dc.CreateDatabase() ' Datenbankdatei wird im Verzeichnis erzeugt
             dropdb = True
         End If
+        ' Refresh runs this again, so the connection of the last run is closed first.
+        If Connection IsNot Nothing Then Connection.Close()
         Connection = New SqlCeConnection("data source=" & dropfile)
         Connection.Open() ' öffnen
         If dropdb = True Then
@@ -275,6 +277,8 @@ Public Class Form1
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim vIndex As Object
+        ' With no listed entry there is nothing to step back to.
+        If nmax = 0 Then Exit Sub
         ' Power is False during showRecord, so any text it puts into the boxes is not saved back
         ' by changeRecord.
         Power = False
@@ -346,6 +350,7 @@ Public Class Form1
         textParam.Value = TextBox2.Text
         sqlcmd.Parameters.Add(textParam)
         sqlcmd.ExecuteNonQuery()
+        sqlcmd.Dispose()
     End Sub
 
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click

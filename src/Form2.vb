@@ -16,6 +16,7 @@ Public Class Form2
 
         Dim mycmd2 As System.Data.SqlServerCe.SqlCeCommand = New System.Data.SqlServerCe.SqlCeCommand("UPDATE Tagebuch SET Datum='" & cerun501.ConvertSQLDate(Zustand) & "' WHERE [ID] = " & cerun501.idx(cerun501.CurrentIndex), DiaryDatabase.Connection)
         mycmd2.ExecuteNonQuery()
+        mycmd2.Dispose()
 
         cerun501.Power = True
         cerun501.RefreshTimer.Enabled = True

@@ -30,6 +30,7 @@ Public Class Form3
 
         Dim da As New System.Data.SqlServerCe.SqlCeDataAdapter(mycmd)
         da.Fill(Tagebuch)
+        da.Dispose() : mycmd.Dispose()
         DataGrid1.DataSource = Tagebuch
 
     End Sub
@@ -45,6 +46,9 @@ Public Class Form3
         ' column.
         column = 2
         Feld = DataGrid1.Item(row, column)
+        ' With no hit or no row selected the read fails or meets the grid's empty new row, and the
+        ' search stays open.
+        If Err.Number <> 0 Or IsDBNull(Feld) Then Exit Sub
         ' If no idx entry matches (a month filter can leave the entry out of the list),
         ' CurrentIndex keeps its old value and showRecord changes nothing.
         For cursor = 1 To cerun501.nmax
@@ -83,7 +87,7 @@ Public Class Form3
         Dim visibleHeight
 
 
-        Dim ip As New Microsoft.WindowsCE.Forms.InputPanel
+        Dim ip As Microsoft.WindowsCE.Forms.InputPanel = InputPanel1
         Dim sipBounds As Rectangle
         sipBounds = ip.VisibleDesktop
         visibleHeight = sipBounds.Height

@@ -122,7 +122,7 @@ Public Class Form4
     Public Function Speicher(ByVal pfadx As String, ByVal was As Integer) As Double
         On Error Resume Next
         Dim plattenspeicherAlle, plattenspeicherGenutzt, plattenspeicherFrei, ergebnis As Double
-        Dim Speicherx, Speicherx1, Speicherx2 As Integer
+        Dim Speicherx, Speicherx1, Speicherx2 As Long
         Speicherx = plattenspeicherAlle
         Speicherx1 = plattenspeicherGenutzt
         Speicherx2 = plattenspeicherFrei
@@ -147,10 +147,11 @@ Public Class Form4
     End Sub
     ''' <summary>
     ''' Writes the HTML page, copies every attachment next to it, then offers to open it. It closes
-    ''' the form when done.
+    ''' the form when done. If the page or the copy of an attachment fails, it says so and stays open.
     ''' </summary>
     Sub ExportHtml()
         Dim cHTML, dHTML
+        Dim fehler As Boolean
         On Error Resume Next
         Dim pfadx As String
         pfadx = Me.ComboBox1.Text & "\"
@@ -246,9 +247,12 @@ Public Class Form4
 
             ' Attachments are copied flat next to the page under their datei12 name, and the src
             ' and href values use that same name, so the page links stay relative. Two entries
-            ' with the same datei12 result overwrite each other.
+            ' with the same datei12 result overwrite each other. An entry without attachment has
+            ' nothing to copy; any other failed copy is reported at the end.
+            Err.Clear()
             If cerun501.Sprache = 0 Then File.Copy(datei, pfadx & "Tagebuch\" & cerun501.datei12(datei), True) 'True overwrite
             If cerun501.Sprache = 1 Then File.Copy(datei, pfadx & "Diary\" & cerun501.datei12(datei), True) 'True overwrite
+            If datei <> "" And Err.Number <> 0 Then fehler = True
 
             tex.WriteLine("<table border='0' width='100%' id='table1' cellspacing='0' cellpadding='0'>")
             tex.WriteLine("<tr>")
@@ -307,14 +311,22 @@ Public Class Form4
         tex.WriteLine("</html>")
 
 
+        ' A page that could not be made or written, in a folder that could not be made, fails here.
+        Err.Clear()
         tex.Flush()
         tex.Close()
+        If Err.Number <> 0 Then fehler = True
 
         r.Close()
         cmd.Dispose()
         Call cerun501.mouse(0)
 
 
+        If fehler Then
+            If cerun501.Sprache = 0 Then MsgBox("HTML-Erstellung des Tagebuchs fehlgeschlagen. Dateiname: " & html, MsgBoxStyle.Critical)
+            If cerun501.Sprache = 1 Then MsgBox("Creation HTML-file of the diary failed. Filename: " & html, MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         If cerun501.Sprache = 0 Then MsgBox("HTML-Erstellung des Tagebuchs erfolgreich. Bitte syncronisieren Sie mit dem PC. Dateiname: " & html, MsgBoxStyle.Information)
         If cerun501.Sprache = 1 Then MsgBox("Creation HTML-file of the diary successful. Please sync with the desktop PC. Filename: " & html, MsgBoxStyle.Information)
 

@@ -46,9 +46,9 @@ Module cerun501
     Public Declare Function GetDiskFreeSpaceExW Lib "coredll.dll" ( _
         ByVal lpDirectoryName As String, _
         ByRef lpFreeBytesAvailableToCaller As _
-        Integer, ByRef lpTotalNumberOfBytes As _
-        Integer, ByRef lpTotalNumberOfFreeBytes _
-        As Integer) As Boolean
+        Long, ByRef lpTotalNumberOfBytes As _
+        Long, ByRef lpTotalNumberOfFreeBytes _
+        As Long) As Boolean
 
     Public Declare Function GetFileAttributes Lib "Coredll" Alias "GetFileAttributesW" (ByVal lpFileName As String) As Integer
 

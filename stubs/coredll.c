@@ -3,7 +3,6 @@
  * file is built under each name that the code uses (libcoredll.so, Coredll, libshelly.so).
  * Strings arrive as UTF-8 and hold the program's backslashes. The device's programs (about.exe,
  * iexplore.exe) and its shell are not here: their calls are written to standard output. */
-#include <limits.h>
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
@@ -28,21 +27,17 @@ int GetUserDefaultLangID(void)
     return 0x0409;
 }
 
-static int clamp(unsigned long long n)
-{
-    return n > INT_MAX ? INT_MAX : (int)n;
-}
-
-int GetDiskFreeSpaceExW(const char *dir, int *free_to_caller, int *total, int *total_free)
+int GetDiskFreeSpaceExW(const char *dir, unsigned long long *free_to_caller, unsigned long long *total,
+                        unsigned long long *total_free)
 {
     struct statvfs fs;
     char *p = path_of(dir);
     int ok = statvfs(p, &fs) == 0;
     free(p);
     if (!ok) return 0;
-    *free_to_caller = clamp((unsigned long long)fs.f_bavail * fs.f_frsize);
-    *total = clamp((unsigned long long)fs.f_blocks * fs.f_frsize);
-    *total_free = clamp((unsigned long long)fs.f_bfree * fs.f_frsize);
+    *free_to_caller = (unsigned long long)fs.f_bavail * fs.f_frsize;
+    *total = (unsigned long long)fs.f_blocks * fs.f_frsize;
+    *total_free = (unsigned long long)fs.f_bfree * fs.f_frsize;
     return 1;
 }
 

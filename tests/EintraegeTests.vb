@@ -97,11 +97,12 @@ Public Class NeuUndLöschenTests
     End Sub
 
     <Fact>
-    Public Sub Neu_unter_einem_Monatsfilter_nimmt_die_nächste_ID_aller_Einträge()
+    Public Sub Ein_leerer_Monat_blättert_nicht_und_Neu_nimmt_die_nächste_ID_aller_Einträge()
         Dim f = Starten()
         Dim monat As Integer = (Now.Month + 5) Mod 12 + 1
         f.MenuItem36.MenuItems(monat + 1).PerformClick()
         Assert.Empty(Liste(f))
+        f.Button2.PerformClick()
         f.MenuItem1.PerformClick()
         Assert.Equal({1, 3, 2}, IDs(f))
         Assert.Equal("New", f.TextBox2.Text)

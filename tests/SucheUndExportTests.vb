@@ -18,7 +18,11 @@ Public Class SucheTests
         Dim f = Starten()
         f.TextBox2.Text = "Regen"
         f.ComboBox1.SelectedIndex = 0
-        Dim suche = Suchen(f, "e")
+        Dim suche = Suchen(f, "nirgends")
+        suche.MenuItem2.PerformClick()
+        Assert.False(suche.IsDisposed)
+        suche.TextBox1.Text = "e"
+        suche.Button1.PerformClick()
         Assert.Equal(2, CType(suche.DataGrid1.DataSource, DataTable).Rows.Count)
         suche.TextBox1.Text = "Erster"
         suche.Button1.PerformClick()
@@ -68,6 +72,8 @@ Public Class ExportTests
         Dim aufruf = Ausgabe(Sub() Exportieren(f, Sub(d) angezeigt = d.Label2.Text & "|" & d.Label3.Text))
         Assert.StartsWith("Files: 2" & vbCrLf & "Size: " & länge & " Bytes|\My Documents\: ", angezeigt)
         Assert.EndsWith(" Bytes free" & vbCrLf & "Memory OK.", angezeigt)
+        Dim frei = New DriveInfo("/My Documents").TotalFreeSpace, gezeigt = CLng(Split(Split(angezeigt, "\: ")(1), " ")(0))
+        Assert.True(Math.Abs(gezeigt - frei) < 2 ^ 26, gezeigt & " Bytes free, " & frei & " expected")
         Dim seite = Encoding.GetEncoding(1252).GetString(File.ReadAllBytes(Export & "Diary.html"))
         Assert.Contains("Erster Eintrag", seite)
         Assert.Contains("<img border='0' src='bild.jpg'", seite)
@@ -112,6 +118,25 @@ Public Class ExportTests
         For Each name In namen
             Assert.True(File.Exists(Export & name), name)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub Ein_fehlender_Anhang_zählt_nicht_und_der_Export_meldet_den_Fehler()
+        Dim f = Starten()
+        Anhängen(f, 0, Anhang("bild.jpg"))
+        Dim länge = New FileInfo(Anhang("bild.jpg")).Length
+        Anhängen(f, 1, Anhang("weg.txt"))
+        File.Delete(Anhang("weg.txt"))
+        Dim größe As String = Nothing
+        Antworten(Of Form4)(Sub(d)
+                                größe = d.Label2.Text
+                                Antworten("OK", "No")
+                                d.MenuItem2.PerformClick()
+                                d.MenuItem1.PerformClick()
+                            End Sub)
+        f.MenuItem31.PerformClick()
+        Assert.Equal("Files: 2" & vbCrLf & "Size: " & länge & " Bytes", größe)
+        Assert.Equal("Creation HTML-file of the diary failed. Filename: \My Documents\Diary\Diary.html", Meldung)
     End Sub
 
     <Fact>
