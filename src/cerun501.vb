@@ -27,15 +27,14 @@ Module cerun501
         ByVal lpWindowName As String) As Integer
 
     ''' <summary>
-    ''' 3 is SWP_NOSIZE Or SWP_NOMOVE, so the zero position and size passed to SetWindowPos are
-    ''' ignored and only the z-order changes.
+    ''' The zero position and size passed to SetWindowPos are ignored, so only the z-order changes.
     ''' </summary>
-    Public Const Flags = 3
+    Public Const Flags = SWP_NOSIZE Or SWP_NOMOVE
     Public Const SWP_NOSIZE = &H1
     Public Const SWP_NOMOVE = &H2
 
     Public Const HWND_TOPMOST = -1
-    Public Const HWND_MOST = 0
+    Public Const HWND_TOP = 0
     Public Const HWND_NOTOPMOST = -2
 
     Public Declare Function GetUserDefaultLangID Lib "Coredll" () As Integer
@@ -150,7 +149,6 @@ Module cerun501
     End Sub
     Public Sub lesencolor()
         On Error Resume Next
-        Pfad = apath()
         Pfad = apath()
         Dim rr, gg, bb, rx, gx, bx As Object
         ' color.ini holds six lines: back R, G, B, then fore R, G, B, followed by the ColorsInHtml
@@ -412,8 +410,8 @@ Module cerun501
         tx = "#NETCF_AGL_BASE_"
 
         x = FindWindow(tx, Form.Text)
-        ' 0 matches HWND_TOP, which raises the window without making it topmost.
-        SetWindowPos(x, HWND_MOST, 0, 0, 0, 0, Flags)
+        ' HWND_TOP raises the window without making it topmost.
+        SetWindowPos(x, HWND_TOP, 0, 0, 0, 0, Flags)
     End Sub
     Public Function VersionOS() As Integer
         Dim Major, Minor, Revision, Build As Object
