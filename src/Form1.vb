@@ -471,7 +471,7 @@ Public Class Form1
         If Sprache = 0 Then ofd.Title = "Bild auswählen..."
         If Sprache = 1 Then ofd.Title = "Select Picture..."
         ofd.ShowDialog()
-        x = ofd.FileName.ToString
+        x = ofd.FileName
         ' An empty name means the dialog was cancelled, and the stored file stays unchanged.
         If x = "" Then Exit Sub
         sqlcmd = New SqlCeCommand(sqlString, Connection)
@@ -514,7 +514,7 @@ Public Class Form1
         If Sprache = 0 Then ofd.InitialDirectory = "My documents\eigene videos"
         If Sprache = 1 Then ofd.InitialDirectory = "My documents\my videos"
         ofd.ShowDialog()
-        x = ofd.FileName.ToString
+        x = ofd.FileName
         If x = "" Then Exit Sub
         sqlcmd = New SqlCeCommand(sqlString, Connection)
         sqlString = "UPDATE Tagebuch SET Datei=@Datei WHERE [ID] = " & idx(CurrentIndex)
@@ -531,7 +531,7 @@ Public Class Form1
         Dim sqlcmd As SqlCeCommand, sqlString As String
         Dim ofd As OpenFileDialog = New OpenFileDialog
         ofd.ShowDialog()
-        x = ofd.FileName.ToString
+        x = ofd.FileName
         If x = "" Then Exit Sub
         sqlcmd = New SqlCeCommand(sqlString, Connection)
         sqlString = "UPDATE Tagebuch SET Datei=@Datei WHERE [ID] = " & idx(CurrentIndex)
@@ -553,7 +553,7 @@ Public Class Form1
         If Sprache = 0 Then ofd.InitialDirectory = "My documents\eigene musik"
         If Sprache = 1 Then ofd.InitialDirectory = "My documents\my music"
         ofd.ShowDialog()
-        x = ofd.FileName.ToString
+        x = ofd.FileName
         If x = "" Then Exit Sub
         sqlcmd = New SqlCeCommand(sqlString, Connection)
         sqlString = "UPDATE Tagebuch SET Datei=@Datei WHERE [ID] = " & idx(CurrentIndex)
@@ -612,7 +612,7 @@ Public Class Form1
             s = s + "HTML-Export: können Sie benutzen um Ihr Tagebuch auf den Desktop PC zu übertragen und auszudrücken. Dabei "
             s = s + "werden alle Dateien (auch Bilder, Videos usw.) in das Verzeichnis 'My Documents\Tagebuch' kopiert. Die Datei 'Tagebuch.htm' "
             s = s + "rufen Sie nach dem Exportieren und Synchronisieren mit dem PC auf."
-            MsgBoxB(s, 32, "Hilfe...")
+            MsgBoxB(s, MsgBoxStyle.Question, "Hilfe...")
         Else
             s = "The Data of the Diary is stored in a SQL Database. On first start of the program "
             s = s + "the database will be opened with a new record. Before the first start you should have installed the'SQL Server Mobile'. "
@@ -624,7 +624,7 @@ Public Class Form1
             s = s + "HTML-Export: you can use to copy your diary to the Desktop PC and print. Therefore "
             s = s + "all files (pictures, videos etc. too) will be copied in the directory 'My Documents\Diary'. After export and syncronisation with the PC  "
             s = s + "you simply activate the file 'Diary.html'."
-            MsgBoxB(s, 32, "Help...")
+            MsgBoxB(s, MsgBoxStyle.Question, "Help...")
         End If
     End Sub
 
