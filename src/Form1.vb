@@ -171,7 +171,7 @@ Public Class Form1
     End Sub
 
     Sub comboDB()
-        Dim sqlcmd As SqlCeCommand = Nothing, sqlString As String
+        Dim sqlcmd As SqlCeCommand = Nothing
         Dim sqldata As SqlCeDataReader = Nothing
         Dim de As Object
         On Error Resume Next
@@ -184,7 +184,6 @@ Public Class Form1
         TextBox1.Visible = False
         TextBox1.Text = ""
         TextBox2.Text = ""
-        sqlcmd = Nothing
         If filter = "" Or filter = "*" Then
             sqlcmd = New SqlCeCommand("SELECT * FROM Tagebuch ORDER BY [Datum] ASC", Connection)
         Else

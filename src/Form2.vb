@@ -12,9 +12,9 @@ Public Class Form2
         cerun501.Power = False
         ' Only the date part is kept, and the short-date text follows the device culture before it
         ' goes through ConvertSQLDate.
-        Dim Zustand As Object = FormatDateTime(MonthCalendar1.SelectionStart.Date, DateFormat.ShortDate)
+        Dim Datum As Object = FormatDateTime(MonthCalendar1.SelectionStart.Date, DateFormat.ShortDate)
 
-        Dim mycmd2 As System.Data.SqlServerCe.SqlCeCommand = New System.Data.SqlServerCe.SqlCeCommand("UPDATE Tagebuch SET Datum='" & cerun501.ConvertSQLDate(Zustand) & "' WHERE [ID] = " & cerun501.idx(cerun501.CurrentIndex), DiaryDatabase.Connection)
+        Dim mycmd2 As System.Data.SqlServerCe.SqlCeCommand = New System.Data.SqlServerCe.SqlCeCommand("UPDATE Tagebuch SET Datum='" & cerun501.ConvertSQLDate(Datum) & "' WHERE [ID] = " & cerun501.idx(cerun501.CurrentIndex), DiaryDatabase.Connection)
         mycmd2.ExecuteNonQuery()
         mycmd2.Dispose()
 

@@ -15,8 +15,6 @@ Public Class Form3
         DataGrid1.DataSource = Nothing
         Dim mycmd As System.Data.SqlServerCe.SqlCeCommand
         Dim Feld
-        Dim rdr As System.Data.SqlServerCe.SqlCeDataReader = Nothing
-        mycmd = Nothing
 
         Feld = TextBox1.Text
 
@@ -40,7 +38,7 @@ Public Class Form3
         On Error Resume Next
 
         Dim row, column, Feld
-        Dim cursor
+        Dim nr
         row = DataGrid1.CurrentRowIndex
         ' Column 2 of SELECT * is read as the entry ID, so the table must keep ID as its third
         ' column.
@@ -51,9 +49,9 @@ Public Class Form3
         If Err.Number <> 0 Or IsDBNull(Feld) Then Exit Sub
         ' If no idx entry matches (a month filter can leave the entry out of the list),
         ' CurrentIndex keeps its old value and showRecord changes nothing.
-        For cursor = 1 To cerun501.nmax
-            If Feld = cerun501.idx(cursor) Then
-                cerun501.CurrentIndex = cursor
+        For nr = 1 To cerun501.nmax
+            If Feld = cerun501.idx(nr) Then
+                cerun501.CurrentIndex = nr
                 Exit For
             End If
         Next
@@ -87,10 +85,7 @@ Public Class Form3
         Dim visibleHeight
 
 
-        Dim ip As Microsoft.WindowsCE.Forms.InputPanel = InputPanel1
-        Dim sipBounds As Rectangle
-        sipBounds = ip.VisibleDesktop
-        visibleHeight = sipBounds.Height
+        visibleHeight = InputPanel1.VisibleDesktop.Height
 
         If InputPanel1.Enabled = True Then
             ' VisibleDesktop leaves out the open input panel, so the grid ends 4 pixels above it.

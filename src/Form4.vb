@@ -421,24 +421,24 @@ Public Class Form4
         On Error Resume Next
         Dim pfadx As String
         pfadx = Me.ComboBox1.Text & "\"
-        Dim msg, smsg
-        If cerun501.Sprache = 0 Then smsg = pfadx & "Tagebuch\"
-        If cerun501.Sprache = 1 Then smsg = pfadx & "Diary\"
+        Dim msg, verzeichnis
+        If cerun501.Sprache = 0 Then verzeichnis = pfadx & "Tagebuch\"
+        If cerun501.Sprache = 1 Then verzeichnis = pfadx & "Diary\"
         ' Without an earlier export in the current language, nothing is asked and nothing is
         ' deleted.
-        If IO.Directory.Exists(smsg) = False Then Exit Sub
-        If cerun501.Sprache = 0 Then msg = MsgBox("Wollen Sie das Verzeichnis '" & smsg & "' und alle Dateien darin löschen?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Löschen...")
-        If cerun501.Sprache = 1 Then msg = MsgBox("Would you like the folder '" & smsg & "' and all files delete?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Delete...")
+        If IO.Directory.Exists(verzeichnis) = False Then Exit Sub
+        If cerun501.Sprache = 0 Then msg = MsgBox("Wollen Sie das Verzeichnis '" & verzeichnis & "' und alle Dateien darin löschen?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Löschen...")
+        If cerun501.Sprache = 1 Then msg = MsgBox("Would you like the folder '" & verzeichnis & "' and all files delete?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Delete...")
 
         If msg = vbNo Then Exit Sub
-        If Directory.Exists(smsg) = True Then
+        If Directory.Exists(verzeichnis) = True Then
             Dim v
             ' The files are removed one by one before the folder itself is deleted with all its
             ' content.
-            For Each v In Directory.GetFiles(smsg, "*.*")
+            For Each v In Directory.GetFiles(verzeichnis, "*.*")
                 File.Delete(v)
             Next
-            Directory.Delete(smsg, True)
+            Directory.Delete(verzeichnis, True)
         End If
 
         ' This runs again so the free space and Confirmed reflect the deletion.
